@@ -22,7 +22,7 @@ Public Class Printing
     Shared Sub New()
         Dim pps As New PageSettings
         ReDim gPrinters(0 To (PrinterSettings.InstalledPrinters.Count - 1))
-        PrinterSettings.InstalledPrinters.CopyTo(gPrinters, 0)
+        DirectCast(PrinterSettings.InstalledPrinters, ICollection).CopyTo(gPrinters, 0)
     End Sub
 
     Public Shared Function DefaultPrinterName() As String
@@ -78,7 +78,7 @@ Public Class Printing
         Dim pps As New PageSettings
         pps.PrinterSettings.PrinterName = PrinterName
         ReDim Papersizes(0 To pps.PrinterSettings.PaperSizes.Count - 1)
-        pps.PrinterSettings.PaperSizes.CopyTo(Papersizes, 0)
+        DirectCast(pps.PrinterSettings.PaperSizes, ICollection).CopyTo(Papersizes, 0)
     End Function
 
     Public Shared Sub DeleteCustomPapersize(ByVal PrinterName As String, _
