@@ -1,0 +1,81 @@
+Imports Document
+Imports PaperizeDialogDemo
+
+''' <summary>The demo's main window, driven through its own menu and reports box.</summary>
+Public Class MainWindowTests
+
+    Private Shared Function SaveReports(ByVal ParamArray names As String()) As ConfigInformationCollection
+        NewCollectionFile()
+        Dim saved As New ConfigInformationCollection
+        For Each name As String In names
+            saved.Add(New DocumentInformation With {.Name = name, .ReportFile = ReportFile(name)})
+        Next
+        saved.Save()
+        Return saved
+    End Function
+
+    <Fact>
+    Public Sub StartListsTheSavedReportsAndLoadsTheFirst()
+        Dim saved As ConfigInformationCollection = SaveReports("Sales", "Stock")
+        Using form As New FormPapersizeDialogDemo
+            form.Show()
+            Assert.Equal(saved.Names, form.ToolStripComboBoxReports.Items.Cast(Of String))
+            Assert.Contains(saved(saved.Names(0)).ReportFile, form.CrystalReportViewer1.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LoadOtherReportAddsItOnceAndCancelChangesNothing()
+        Dim file As String = NewCollectionFile()
+        Dim sales As String = ReportFile("Sales")
+        Using form As New FormPapersizeDialogDemo
+            form.Show()
+            Answer(AddressOf form.ToolStripMenuItemLoadOtherReport.PerformClick, Sub(d) ChooseFile(d, sales))
+            Assert.Equal({"Sales"}, form.ToolStripComboBoxReports.Items.Cast(Of String))
+            Assert.Contains(sales, form.CrystalReportViewer1.Text)
+            Dim loaded As DocumentInformation = New ConfigInformationCollection().Item("Sales")
+            Assert.Equal(sales, loaded.ReportFile)
+            Assert.Equal("PDF", loaded.PrintOptions.PrinterName)
+
+            Answer(AddressOf form.ToolStripMenuItemLoadOtherReport.PerformClick, Sub(d) ChooseFile(d, sales))
+            Assert.Equal({"Sales"}, New ConfigInformationCollection().Names)
+
+            Dim written As Date = IO.File.GetLastWriteTimeUtc(file)
+            Answer(AddressOf form.ToolStripMenuItemLoadOtherReport.PerformClick, Sub(d) ChooseFile(d, Nothing))
+            Assert.Equal(written, IO.File.GetLastWriteTimeUtc(file))
+            Assert.Equal({"Sales"}, form.ToolStripComboBoxReports.Items.Cast(Of String))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PickingASavedReportLoadsAndZoomsIt()
+        Dim saved As ConfigInformationCollection = SaveReports("Sales", "Stock")
+        Using form As New FormPapersizeDialogDemo
+            form.Show()
+            form.ToolStripComboBoxReports.SelectedIndex = 1
+            Assert.Contains(saved(saved.Names(1)).ReportFile, form.CrystalReportViewer1.Text)
+            Assert.Contains("Zoom: 2", form.CrystalReportViewer1.Text)
+        End Using
+        Assert.False(New Factory().LoadReport("Unknown"))
+    End Sub
+
+    <Fact>
+    Public Sub CurrentSettingsShowTheLoadedReportOnly()
+        SaveReports("Sales")
+        Dim shown As Object = Nothing
+        Using form As New FormPapersizeDialogDemo
+            form.Show()
+            Answer(AddressOf form.ToolStripMenuItemShowDocumentInformations.PerformClick,
+                   Sub(d)
+                       shown = Descendants(d).OfType(Of PropertyGrid).Single().SelectedObject
+                       d.Close()
+                   End Sub)
+        End Using
+        Assert.Equal("Sales", DirectCast(shown, DocumentInformation).Name)
+
+        shown = Nothing
+        Answer(AddressOf New Factory().ShowPrintOptions, Sub(d) shown = d)
+        Assert.Null(shown)
+    End Sub
+
+End Class
