@@ -25,6 +25,9 @@ Public Class PapersizeDialog
         ' Matches the PaperName property of System.Drawing.Printing.PaperSize items.
         Me.ListBoxPapersizes.DisplayMember = "PaperName"
         Me.ComboBoxInstallPrinters.DataSource = Printing.InstallPrinters
+        ' Mono's scroll bar takes the focus when clicked, which would leave the margin box it tunes.
+        GetType(Control).GetMethod("SetStyle", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+            .Invoke(Me.HScrollBar1, New Object() {ControlStyles.Selectable, False})
     End Sub
 
     Public Sub SetArg(ByVal arg As PapersizeDialogArg)
@@ -35,6 +38,9 @@ Public Class PapersizeDialog
 
         With Me.gArg.PrintOptions
             Me.ComboBoxInstallPrinters.Text = .PrinterName
+            ' Fills the paper list and selects the report's paper even when the box already showed
+            ' that printer, and so raised no event.
+            Me.ComboBoxInstallPrinters_TextChanged(Me, EventArgs.Empty)
             Me.RadioButtonHorizontal.Checked = Not .Papersize.IsLandscape
             Me.RadioButtonVertical.Checked = .Papersize.IsLandscape
 
@@ -45,7 +51,7 @@ Public Class PapersizeDialog
     End Sub
 
     Private Sub ComboBoxInstallPrinters_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
-        Handles ComboBoxInstallPrinters.TextChanged
+        Handles ComboBoxInstallPrinters.TextChanged, ComboBoxInstallPrinters.SelectedIndexChanged
 
         ' When gArg is Nothing the flag stays True, so the constructor's DataSource assignment
         ' leaves change handling off until SetArg.
@@ -59,10 +65,12 @@ Public Class PapersizeDialog
             Return
         End If
 
+        Me.gOrigPrintOptions = Me.gArg.PrintOptions.Clone()
         Me.gArg.PrintOptions.PrinterName = Me.ComboBoxInstallPrinters.Text
         Me.ListBoxPapersizes.SelectedItem = Printing.Papersize(Me.ListBoxPapersizes.DataSource, Me.gArg.PrintOptions.Papersize.PaperName)
 
         Me.gIsInitializing = False
+        Me.UpdatePrintOptions()
     End Sub
 
     Private Sub ListBoxPapersizes_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
