@@ -51,6 +51,32 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Public Sub Refresh()
         End Sub
 
+        ''' <summary>Stands in for the engine's printing: one page per copy, on the printer, paper,
+        ''' orientation and margins of PrintOptions, with the report's file name drawn inside the margins.</summary>
+        Public Sub PrintToPrinter(ByVal nCopies As Integer, ByVal collated As Boolean, ByVal startPageN As Integer, ByVal endPageN As Integer)
+            Using document As New System.Drawing.Printing.PrintDocument
+                With document.DefaultPageSettings
+                    If PrintOptions.PrinterName <> "" Then .PrinterSettings.PrinterName = PrintOptions.PrinterName
+                    For Each paper As System.Drawing.Printing.PaperSize In .PrinterSettings.PaperSizes
+                        If PrintOptions.PaperSize <> 0 AndAlso paper.RawKind = PrintOptions.PaperSize Then .PaperSize = paper
+                    Next
+                    If PrintOptions.PaperOrientation <> 0 Then .Landscape = (PrintOptions.PaperOrientation = CrystalDecisions.Shared.PaperOrientation.Landscape)
+                    With PrintOptions.PageMargins
+                        document.DefaultPageSettings.Margins = New System.Drawing.Printing.Margins( _
+                            CInt(.leftMargin / 14.4), CInt(.rightMargin / 14.4), CInt(.topMargin / 14.4), CInt(.bottomMargin / 14.4))
+                    End With
+                End With
+                Dim printed As Integer = 0
+                AddHandler document.PrintPage, _
+                    Sub(sender, e)
+                        e.Graphics.DrawString(IO.Path.GetFileName(FileName), System.Drawing.SystemFonts.DefaultFont, System.Drawing.Brushes.Black, e.MarginBounds)
+                        printed += 1
+                        e.HasMorePages = printed < nCopies
+                    End Sub
+                document.Print()
+            End Using
+        End Sub
+
     End Class
 
     Public Class PrintOptions

@@ -78,4 +78,34 @@ Public Class MainWindowTests
         Assert.Null(shown)
     End Sub
 
+    <Fact>
+    Public Sub PrintTestPrintsTheReportWithItsOptions()
+        Dim saved As ConfigInformationCollection = SaveReports("Sales")
+        With saved("Sales").PrintOptions
+            .PrinterName = "PDF"
+            .Papersize = Converter.DrawingPapersizeToDocumentPapersize(Printing.Papersize("PDF", "US Letter"))
+            .Papersize.IsLandscape = True
+        End With
+        saved.Save()
+        Dim folder As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        IO.Directory.CreateDirectory(folder)
+        Dim before As String() = IO.Directory.GetFiles(folder)
+        Using form As New FormPapersizeDialogDemo
+            form.Show()
+            form.ToolStripMenuItemPrint.PerformClick()
+        End Using
+        ' cups-pdf writes the file while it converts: wait until pdfinfo reads a page size from it.
+        Dim info As String = ""
+        For wait As Integer = 1 To 60
+            Threading.Thread.Sleep(1000)
+            Dim printed As String = IO.Directory.GetFiles(folder, "*.pdf").Except(before).FirstOrDefault()
+            If printed Is Nothing Then Continue For
+            Using pdfinfo As Process = Process.Start(New ProcessStartInfo("pdfinfo", """" & printed & """") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+                info = pdfinfo.StandardOutput.ReadToEnd()
+            End Using
+            If info.Contains("Page size:") Then Exit For
+        Next
+        Assert.Contains("792 x 612 pts", info)
+    End Sub
+
 End Class

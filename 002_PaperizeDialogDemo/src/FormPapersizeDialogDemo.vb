@@ -49,7 +49,7 @@ Public Class FormPapersizeDialogDemo
     End Sub
 
     Private Sub ToolStripMenuItemPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemPrint.Click
-
+        CryFactory.CryDocument.PrintToPrinter(1, False, 0, 0)
     End Sub
 
 End Class
