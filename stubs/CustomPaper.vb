@@ -17,9 +17,8 @@ Namespace LzmTW.ApplicationBase
                                              ByVal right As Single, ByVal bottom As Single)
             Dim lines As New List(Of String)(RemovePaper(PpdFile(printerName), paperName))
             Dim w As String = Points(width), h As String = Points(height)
-            Dim values As String() = { _
-                String.Format("""<</PageSize[{0} {1}]/ImagingBBox null>>setpagedevice""", w, h), _
-                String.Format("""<</PageSize[{0} {1}]/ImagingBBox null>>setpagedevice""", w, h), _
+            Dim pageSize As String = String.Format("""<</PageSize[{0} {1}]/ImagingBBox null>>setpagedevice""", w, h)
+            Dim values As String() = {pageSize, pageSize, _
                 String.Format("""{0} {1} {2} {3}""", Points(left), Points(bottom), Points(width - right), Points(height - top)), _
                 String.Format("""{0} {1}""", w, h)}
             For i As Integer = 0 To gKeywords.Length - 1

@@ -58,9 +58,12 @@ Namespace CrystalDecisions.CrystalReports.Engine
                 With document.DefaultPageSettings
                     If PrintOptions.PrinterName <> "" Then .PrinterSettings.PrinterName = PrintOptions.PrinterName
                     For Each paper As System.Drawing.Printing.PaperSize In .PrinterSettings.PaperSizes
-                        If PrintOptions.PaperSize <> 0 AndAlso paper.RawKind = PrintOptions.PaperSize Then .PaperSize = paper
+                        If PrintOptions.PaperSize <> CrystalDecisions.Shared.PaperSize.DefaultPaperSize AndAlso paper.RawKind = PrintOptions.PaperSize Then
+                            .PaperSize = paper
+                            Exit For
+                        End If
                     Next
-                    If PrintOptions.PaperOrientation <> 0 Then .Landscape = (PrintOptions.PaperOrientation = CrystalDecisions.Shared.PaperOrientation.Landscape)
+                    If PrintOptions.PaperOrientation <> CrystalDecisions.Shared.PaperOrientation.DefaultPaperOrientation Then .Landscape = (PrintOptions.PaperOrientation = CrystalDecisions.Shared.PaperOrientation.Landscape)
                     With PrintOptions.PageMargins
                         document.DefaultPageSettings.Margins = New System.Drawing.Printing.Margins( _
                             CInt(.leftMargin / 14.4), CInt(.rightMargin / 14.4), CInt(.topMargin / 14.4), CInt(.bottomMargin / 14.4))

@@ -4,16 +4,6 @@ Imports PaperizeDialogDemo
 ''' <summary>The demo's main window, driven through its own menu and reports box.</summary>
 Public Class MainWindowTests
 
-    Private Shared Function SaveReports(ByVal ParamArray names As String()) As ConfigInformationCollection
-        NewCollectionFile()
-        Dim saved As New ConfigInformationCollection
-        For Each name As String In names
-            saved.Add(New DocumentInformation With {.Name = name, .ReportFile = ReportFile(name)})
-        Next
-        saved.Save()
-        Return saved
-    End Function
-
     <Fact>
     Public Sub StartListsTheSavedReportsAndLoadsTheFirst()
         Dim saved As ConfigInformationCollection = SaveReports("Sales", "Stock")

@@ -1,3 +1,5 @@
+Imports Document
+
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>Helpers of the tests: modal dialogs answered from a timer, report files, the saved collection.</summary>
@@ -47,6 +49,17 @@ Module Modal
         Dim file As String = AppDomain.CurrentDomain.BaseDirectory & "DocumentInformation.bin"
         IO.File.Delete(file)
         Return file
+    End Function
+
+    ''' <summary>A new collection file holding these reports.</summary>
+    Public Function SaveReports(ByVal ParamArray names As String()) As ConfigInformationCollection
+        NewCollectionFile()
+        Dim saved As New ConfigInformationCollection
+        For Each name As String In names
+            saved.Add(New DocumentInformation With {.Name = name, .ReportFile = ReportFile(name)})
+        Next
+        saved.Save()
+        Return saved
     End Function
 
 End Module

@@ -33,9 +33,8 @@ Public Class PapersizeDialogTests
 
     <Fact>
     Public Sub SettingsDialogChangesTheReportAndOkSavesThem()
-        NewCollectionFile()
-        Dim saved As New ConfigInformationCollection
-        saved.Add(New DocumentInformation With {.Name = "Sales", .ReportFile = ReportFile("Sales"), .PrintOptions = OptionsOn("US Letter")})
+        Dim saved As ConfigInformationCollection = SaveReports("Sales")
+        saved("Sales").PrintOptions = OptionsOn("US Letter")
         saved.Save()
         Dim viewer As New CrystalDecisions.Windows.Forms.CrystalReportViewer
         Dim factory As New Factory With {.cryReportViewer = viewer}
@@ -146,9 +145,8 @@ Public Class PapersizeDialogTests
 
     <Fact>
     Public Sub CancelPutsThePreviousOptionsBack()
-        NewCollectionFile()
-        Dim saved As New ConfigInformationCollection
-        saved.Add(New DocumentInformation With {.Name = "Sales", .ReportFile = ReportFile("Sales"), .PrintOptions = OptionsOn("US Letter")})
+        Dim saved As ConfigInformationCollection = SaveReports("Sales")
+        saved("Sales").PrintOptions = OptionsOn("US Letter")
         saved.Save()
         Dim factory As New Factory
         factory.LoadReport("Sales")
