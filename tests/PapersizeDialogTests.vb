@@ -31,14 +31,20 @@ Public Class PapersizeDialogTests
         wndProc.Invoke(control, {Message.Create(control.Handle, &H202, IntPtr.Zero, New IntPtr(&H10001))})
     End Sub
 
-    <Fact>
-    Public Sub SettingsDialogChangesTheReportAndOkSavesThem()
+    ''' <summary>A factory, with the viewer given, that loaded the saved report Sales on US Letter.</summary>
+    Private Shared Function SalesOnUsLetter(ByVal viewer As CrystalDecisions.Windows.Forms.CrystalReportViewer) As Factory
         Dim saved As ConfigInformationCollection = SaveReports("Sales")
         saved("Sales").PrintOptions = OptionsOn("US Letter")
         saved.Save()
-        Dim viewer As New CrystalDecisions.Windows.Forms.CrystalReportViewer
         Dim factory As New Factory With {.cryReportViewer = viewer}
         factory.LoadReport("Sales")
+        Return factory
+    End Function
+
+    <Fact>
+    Public Sub SettingsDialogChangesTheReportAndOkSavesThem()
+        Dim viewer As New CrystalDecisions.Windows.Forms.CrystalReportViewer
+        Dim factory As Factory = SalesOnUsLetter(viewer)
         Answer(AddressOf factory.ShowPapersizeDialog,
                Sub(form)
                    Dim dialog As PapersizeDialog = DirectCast(form, PapersizeDialog)
@@ -145,11 +151,7 @@ Public Class PapersizeDialogTests
 
     <Fact>
     Public Sub CancelPutsThePreviousOptionsBack()
-        Dim saved As ConfigInformationCollection = SaveReports("Sales")
-        saved("Sales").PrintOptions = OptionsOn("US Letter")
-        saved.Save()
-        Dim factory As New Factory
-        factory.LoadReport("Sales")
+        Dim factory As Factory = SalesOnUsLetter(Nothing)
         Answer(AddressOf factory.ShowPapersizeDialog,
                Sub(form)
                    Dim dialog As PapersizeDialog = DirectCast(form, PapersizeDialog)
