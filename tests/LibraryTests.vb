@@ -22,7 +22,14 @@ Public Class LibraryTests
         Dim options As PrintOptions = Sample().PrintOptions
         Serialize.Save(file, format, options)
         Assert.True(options.Equals(DirectCast(Serialize.Load(file, format, GetType(PrintOptions)), PrintOptions)))
+        Serialize.Save(file, format, New Foreign)
+        Assert.ThrowsAny(Of Exception)(Function() Serialize.Load(file, format, GetType(PrintOptions)))
     End Sub
+
+    ''' <summary>A type that neither the library nor the type asked for holds.</summary>
+    <Serializable>
+    Public Class Foreign
+    End Class
 
     <Fact>
     Public Sub CloneIsDeep()

@@ -86,7 +86,7 @@ Public MustInherit Class ConfigInformationCollectionBase(Of TConfigInformation A
             Save()
         Else
             Dim Arr As TConfigInformation()
-            Arr = CType(Serialize.Load(gFileName, Serialize.FormatType.Binary, Nothing), TConfigInformation())
+            Arr = CType(Serialize.Load(gFileName, Serialize.FormatType.Binary, GetType(TConfigInformation())), TConfigInformation())
 
             Dim obj As TConfigInformation
             For Each obj In Arr

@@ -31,32 +31,52 @@ Public Class Serialize
 
 
     Private Shared Sub SaveXmlFile(ByVal filename As String, ByVal obj As Object)
-        Dim sw As StreamWriter = New StreamWriter(filename, False)
-        sw.Write(GetXML(obj))
-        sw.Close()
+        Using sw As StreamWriter = New StreamWriter(filename, False)
+            sw.Write(GetXML(obj))
+        End Using
     End Sub
 
     Private Shared Function LoadXmlFile(ByVal filename As String, ByVal objtype As Type) As Object
-        Dim sr As StreamReader = New StreamReader(filename, Encoding.Default)
-        Dim obj As Object = GetObj(objtype, sr.ReadToEnd())
-        sr.Close()
-        Return obj
+        Using sr As StreamReader = New StreamReader(filename, Encoding.Default)
+            Return GetObj(objtype, sr.ReadToEnd())
+        End Using
     End Function
 
     Private Shared Sub SaveSerializerFile(ByVal filename As String, ByVal formatter As IFormatter, ByVal obj As Object)
-        Dim fs As Stream = File.Open(filename, FileMode.Create)
-        formatter.Serialize(fs, obj)
-        fs.Close()
+        Using fs As Stream = File.Open(filename, FileMode.Create)
+            formatter.Serialize(fs, obj)
+        End Using
 
     End Sub
 
 
     Private Shared Function LoadDeSerializeFile(ByVal FileName As String, ByVal formatter As IFormatter) As Object
-        Dim fs As Stream = File.Open(FileName, FileMode.Open)
-        Dim obj As Object = formatter.Deserialize(fs)
-        fs.Close()
-        Return obj
+        Using fs As Stream = File.Open(FileName, FileMode.Open)
+            Return formatter.Deserialize(fs)
+        End Using
     End Function
+
+    ''' <summary>
+    ''' Lets a Binary or Soap file name only this library's types and those of the assembly of the
+    ''' type asked for, so that a changed file can't make other types.
+    ''' </summary>
+    Private Class TypeBinder
+        Inherits SerializationBinder
+
+        Private gObjType As Type
+
+        Public Sub New(ByVal objtype As Type)
+            gObjType = objtype
+        End Sub
+
+        Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type
+            Dim name As String = New Reflection.AssemblyName(assemblyName).Name
+            For Each allowed As Reflection.Assembly In New Reflection.Assembly() {GetType(Serialize).Assembly, If(gObjType, GetType(Serialize)).Assembly}
+                If allowed.GetName().Name = name AndAlso allowed.GetType(typeName) IsNot Nothing Then Return allowed.GetType(typeName)
+            Next
+            Throw New SerializationException(typeName & ", " & assemblyName)
+        End Function
+    End Class
 
     Shared Function Clone(ByVal obj As Object) As Object
         Dim sf As New BinaryFormatter
@@ -82,9 +102,9 @@ Public Class Serialize
         Dim result As Object = Nothing
         Select Case formattype
             Case FormatType.Binary
-                result = LoadDeSerializeFile(filename, New BinaryFormatter)
+                result = LoadDeSerializeFile(filename, New BinaryFormatter With {.Binder = New TypeBinder(XmlFormatObjType)})
             Case FormatType.Soap
-                result = LoadDeSerializeFile(filename, New SoapFormatter)
+                result = LoadDeSerializeFile(filename, New SoapFormatter With {.Binder = New TypeBinder(XmlFormatObjType)})
             Case FormatType.Xml
                 result = LoadXmlFile(filename, XmlFormatObjType)
         End Select
