@@ -29,6 +29,12 @@ Public Class MainWindowTests
 
             Answer(AddressOf form.ToolStripMenuItemLoadOtherReport.PerformClick, Sub(d) ChooseFile(d, sales))
             Assert.Equal({"Sales"}, New ConfigInformationCollection().Names)
+            Answer(AddressOf form.ToolStripMenuItemSetPrintOptions.PerformClick,
+                   Sub(d)
+                       DirectCast(d, PapersizeDialog).RadioButtonVertical.Checked = True
+                       DirectCast(d, PapersizeDialog).ButtonOK.PerformClick()
+                   End Sub)
+            Assert.True(New ConfigInformationCollection().Item("Sales").PrintOptions.Papersize.IsLandscape)
 
             Dim written As Date = IO.File.GetLastWriteTimeUtc(file)
             Answer(AddressOf form.ToolStripMenuItemLoadOtherReport.PerformClick, Sub(d) ChooseFile(d, Nothing))

@@ -66,6 +66,11 @@ Public Class PapersizeDialogTests
         Assert.Equal("US Legal", options.Papersize.PaperName)
         Assert.True(options.Papersize.IsLandscape)
         Assert.Equal(100, options.Margins.Top)
+
+        NewCollectionFile()
+        Dim opened As Form = Nothing
+        Answer(AddressOf New Factory().ShowPapersizeDialog, Sub(d) opened = d)
+        Assert.Null(opened)
     End Sub
 
     <Fact>
@@ -119,6 +124,11 @@ Public Class PapersizeDialogTests
             dialog.TextBoxMarginBottom.Focus()
             Assert.Equal(49, changes.Single().Margins.Left)
             Assert.Equal(1050, dialog.HScrollBar1.Maximum)
+            ' A typed margin beyond the scroll range puts the bar at its end.
+            dialog.TextBoxMarginBottom.Text = "20in"
+            dialog.TextBoxMarginTop.Focus()
+            dialog.TextBoxMarginBottom.Focus()
+            Assert.Equal(1050, dialog.HScrollBar1.Value)
         End Using
     End Sub
 

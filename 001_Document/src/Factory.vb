@@ -48,11 +48,12 @@ Public Class Factory
         gDocumentInformation = New DocumentInformation
 
         With gDocumentInformation
-            .Name = FileInfo.Name.Substring(0, FileInfo.Name.LastIndexOf("."))
+            .Name = IO.Path.GetFileNameWithoutExtension(FileInfo.Name)
             .ReportFile = ReportFile
             Converter.CryPrintOptionsToDocumentPrintOptions(gCryDocument.PrintOptions, .PrintOptions)
         End With
 
+        gAllInformations.Remove(gDocumentInformation.Name)
         gAllInformations.Add(gDocumentInformation)
         gAllInformations.Save()
 
@@ -88,6 +89,7 @@ Public Class Factory
 
     Public Sub ShowPapersizeDialog()
         Dim gPapersizeDialog As PapersizeDialog
+        If gDocumentInformation Is Nothing Then Exit Sub
         gOrigPrintOptions = gDocumentInformation.PrintOptions.Clone
         Dim DialogArg As New PapersizeDialogArg
         With DialogArg
@@ -108,10 +110,10 @@ Public Class Factory
 
     Public Sub ShowPrintOptions()
         If gDocumentInformation Is Nothing Then Exit Sub
-        With New FormDocumentInformation()
-            .SetDocumentInformation(gDocumentInformation)
-            .ShowDialog()
-        End With
+        Using InformationForm As New FormDocumentInformation()
+            InformationForm.SetDocumentInformation(gDocumentInformation)
+            InformationForm.ShowDialog()
+        End Using
     End Sub
 
     Private Sub RecieveUpdatePrintOptions(ByVal arg As PrintOptions)

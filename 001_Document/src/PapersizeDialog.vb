@@ -217,8 +217,8 @@ Public Class PapersizeDialog
             .Minimum = 0
             .Maximum = Maxmum
             ' Value must lie between Minimum and Maximum or the scroll bar throws, so a stored
-            ' margin larger than the computed maximum fails here.
-            .Value = Value
+            ' margin beyond them puts the bar at that end.
+            .Value = Math.Max(.Minimum, Math.Min(Value, .Maximum))
         End With
     End Sub
 
