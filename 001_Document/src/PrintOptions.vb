@@ -72,7 +72,7 @@ Public Class PrintOptions
         Dim gPrintOptions As New PrintOptions
 
         With PrintDocument.PrinterSettings.DefaultPageSettings
-            gPrintOptions.PrinterName = .PrinterSettings.PrinterName
+            gPrintOptions.gPrinterName = .PrinterSettings.PrinterName
 
             gPrintOptions.Papersize.PaperName = .PaperSize.PaperName
             gPrintOptions.Papersize.RawKind = .PaperSize.RawKind
