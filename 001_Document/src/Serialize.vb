@@ -72,7 +72,10 @@ Public Class Serialize
         Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type
             Dim name As String = New Reflection.AssemblyName(assemblyName).Name
             For Each allowed As Reflection.Assembly In New Reflection.Assembly() {GetType(Serialize).Assembly, If(gObjType, GetType(Serialize)).Assembly}
-                If allowed.GetName().Name = name AndAlso allowed.GetType(typeName) IsNot Nothing Then Return allowed.GetType(typeName)
+                If allowed.GetName().Name = name Then
+                    Dim found As Type = allowed.GetType(typeName)
+                    If found IsNot Nothing Then Return found
+                End If
             Next
             Throw New SerializationException(typeName & ", " & assemblyName)
         End Function
