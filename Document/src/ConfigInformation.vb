@@ -60,9 +60,7 @@ Public MustInherit Class ConfigInformationCollectionBase(Of TConfigInformation A
     ''' <remarks></remarks>
     Default Public ReadOnly Property Item(ByVal Name As String) As TConfigInformation
         Get
-            Dim pValue As TConfigInformation
-            pValue = CType(Dictionary(Name), TConfigInformation)
-            Return CType(pValue, TConfigInformation)
+            Return CType(Dictionary(Name), TConfigInformation)
         End Get
     End Property
 
@@ -106,7 +104,6 @@ Public MustInherit Class ConfigInformationCollectionBase(Of TConfigInformation A
     End Sub
 
     Public Sub New(ByVal file As String)
-        gFileName = AppDomain.CurrentDomain.BaseDirectory & "{0}.bin"
         gFileName = file
         Load()
     End Sub

@@ -41,14 +41,13 @@ Public Class Factory
             End With
         End Using
         If ReportFile = "" Then Exit Sub
-        Dim FileInfo As New IO.FileInfo(ReportFile)
 
         gCryDocument.Load(ReportFile)
 
         gDocumentInformation = New DocumentInformation
 
         With gDocumentInformation
-            .Name = IO.Path.GetFileNameWithoutExtension(FileInfo.Name)
+            .Name = IO.Path.GetFileNameWithoutExtension(ReportFile)
             .ReportFile = ReportFile
             Converter.CryPrintOptionsToDocumentPrintOptions(gCryDocument.PrintOptions, .PrintOptions)
         End With

@@ -20,7 +20,6 @@ Public Class Printing
     End Sub
 
     Shared Sub New()
-        Dim pps As New PageSettings
         ReDim gPrinters(0 To (PrinterSettings.InstalledPrinters.Count - 1))
         DirectCast(PrinterSettings.InstalledPrinters, ICollection).CopyTo(gPrinters, 0)
     End Sub
