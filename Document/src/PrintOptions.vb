@@ -67,11 +67,11 @@ Public Class PrintOptions
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Shared Function DefaultPrintOptions() As PrintOptions
-        Dim PrintDocument As New PageSettings
+        Dim pps As New PageSettings
 
         Dim gPrintOptions As New PrintOptions
 
-        With PrintDocument.PrinterSettings.DefaultPageSettings
+        With pps.PrinterSettings.DefaultPageSettings
             gPrintOptions.gPrinterName = .PrinterSettings.PrinterName
 
             gPrintOptions.Papersize.PaperName = .PaperSize.PaperName
