@@ -31,7 +31,7 @@ Public Class MainWindowTests
             Assert.Equal({"Sales"}, New ConfigInformationCollection().Names)
             Answer(AddressOf form.ToolStripMenuItemSetPrintOptions.PerformClick,
                    Sub(d)
-                       DirectCast(d, PapersizeDialog).RadioButtonVertical.Checked = True
+                       DirectCast(d, PapersizeDialog).RadioButtonLandscape.Checked = True
                        DirectCast(d, PapersizeDialog).ButtonOK.PerformClick()
                    End Sub)
             Assert.True(New ConfigInformationCollection().Item("Sales").PrintOptions.Papersize.IsLandscape)

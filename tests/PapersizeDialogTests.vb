@@ -52,7 +52,7 @@ Public Class PapersizeDialogTests
                    Assert.Equal("US Letter", dialog.ListBoxPapersizes.SelectedItem.PaperName)
                    Pick(dialog, "US Legal")
                    Assert.Contains("Paper size: 5", viewer.Text)
-                   dialog.RadioButtonVertical.Checked = True
+                   dialog.RadioButtonLandscape.Checked = True
                    Assert.Contains("Orientation: Landscape", viewer.Text)
                    dialog.RadioButtonUnitCm.Checked = True
                    Assert.Equal("35.56cm", dialog.TextBoxPaperHeight.Text)
@@ -78,12 +78,12 @@ Public Class PapersizeDialogTests
         Dim changes As New List(Of PrintOptions)
         Using dialog As PapersizeDialog = Open(OptionsOn("US Letter"), changes)
             Assert.Equal("US Letter", dialog.ListBoxPapersizes.SelectedItem.PaperName)
-            dialog.RadioButtonHorizontal.Checked = True
+            dialog.RadioButtonPortrait.Checked = True
             dialog.TextBoxMarginLeft.Focus()
             dialog.TextBoxMarginTop.Focus()
             Assert.Empty(changes)
             Pick(dialog, "US Legal")
-            dialog.RadioButtonVertical.Checked = True
+            dialog.RadioButtonLandscape.Checked = True
             Assert.Equal(2, changes.Count)
             Assert.Equal("US Legal", changes(0).Papersize.PaperName)
             Assert.False(changes(0).Papersize.IsLandscape)
@@ -166,7 +166,7 @@ Public Class PapersizeDialogTests
                Sub(form)
                    Dim dialog As PapersizeDialog = DirectCast(form, PapersizeDialog)
                    Pick(dialog, "US Legal")
-                   dialog.RadioButtonVertical.Checked = True
+                   dialog.RadioButtonLandscape.Checked = True
                    Assert.Equal(5, CInt(factory.CryDocument.PrintOptions.PaperSize))
                    dialog.ButtonCancel.PerformClick()
                End Sub)

@@ -23,8 +23,8 @@ Partial Class PapersizeDialog
         Me.ComboBoxInstallPrinters = New System.Windows.Forms.ComboBox
         Me.GroupBox2 = New System.Windows.Forms.GroupBox
         Me.GroupBox5 = New System.Windows.Forms.GroupBox
-        Me.RadioButtonVertical = New System.Windows.Forms.RadioButton
-        Me.RadioButtonHorizontal = New System.Windows.Forms.RadioButton
+        Me.RadioButtonLandscape = New System.Windows.Forms.RadioButton
+        Me.RadioButtonPortrait = New System.Windows.Forms.RadioButton
         Me.RadioButtonUnitIn = New System.Windows.Forms.RadioButton
         Me.RadioButtonUnitCm = New System.Windows.Forms.RadioButton
         Me.Label2 = New System.Windows.Forms.Label
@@ -103,8 +103,8 @@ Partial Class PapersizeDialog
         '
         'GroupBox5
         '
-        Me.GroupBox5.Controls.Add(Me.RadioButtonVertical)
-        Me.GroupBox5.Controls.Add(Me.RadioButtonHorizontal)
+        Me.GroupBox5.Controls.Add(Me.RadioButtonLandscape)
+        Me.GroupBox5.Controls.Add(Me.RadioButtonPortrait)
         Me.GroupBox5.Location = New System.Drawing.Point(14, 186)
         Me.GroupBox5.Name = "GroupBox5"
         Me.GroupBox5.Size = New System.Drawing.Size(74, 73)
@@ -112,27 +112,27 @@ Partial Class PapersizeDialog
         Me.GroupBox5.TabStop = False
         Me.GroupBox5.Text = "方向"
         '
-        'RadioButtonVertical
+        'RadioButtonLandscape
         '
-        Me.RadioButtonVertical.AutoSize = True
-        Me.RadioButtonVertical.Checked = True
-        Me.RadioButtonVertical.Location = New System.Drawing.Point(6, 46)
-        Me.RadioButtonVertical.Name = "RadioButtonVertical"
-        Me.RadioButtonVertical.Size = New System.Drawing.Size(65, 16)
-        Me.RadioButtonVertical.TabIndex = 10
-        Me.RadioButtonVertical.TabStop = True
-        Me.RadioButtonVertical.Text = "横向(&L)"
-        Me.RadioButtonVertical.UseVisualStyleBackColor = True
+        Me.RadioButtonLandscape.AutoSize = True
+        Me.RadioButtonLandscape.Checked = True
+        Me.RadioButtonLandscape.Location = New System.Drawing.Point(6, 46)
+        Me.RadioButtonLandscape.Name = "RadioButtonLandscape"
+        Me.RadioButtonLandscape.Size = New System.Drawing.Size(65, 16)
+        Me.RadioButtonLandscape.TabIndex = 10
+        Me.RadioButtonLandscape.TabStop = True
+        Me.RadioButtonLandscape.Text = "横向(&L)"
+        Me.RadioButtonLandscape.UseVisualStyleBackColor = True
         '
-        'RadioButtonHorizontal
+        'RadioButtonPortrait
         '
-        Me.RadioButtonHorizontal.AutoSize = True
-        Me.RadioButtonHorizontal.Location = New System.Drawing.Point(6, 19)
-        Me.RadioButtonHorizontal.Name = "RadioButtonHorizontal"
-        Me.RadioButtonHorizontal.Size = New System.Drawing.Size(65, 16)
-        Me.RadioButtonHorizontal.TabIndex = 9
-        Me.RadioButtonHorizontal.Text = "纵向(&R)"
-        Me.RadioButtonHorizontal.UseVisualStyleBackColor = True
+        Me.RadioButtonPortrait.AutoSize = True
+        Me.RadioButtonPortrait.Location = New System.Drawing.Point(6, 19)
+        Me.RadioButtonPortrait.Name = "RadioButtonPortrait"
+        Me.RadioButtonPortrait.Size = New System.Drawing.Size(65, 16)
+        Me.RadioButtonPortrait.TabIndex = 9
+        Me.RadioButtonPortrait.Text = "纵向(&R)"
+        Me.RadioButtonPortrait.UseVisualStyleBackColor = True
         '
         'RadioButtonUnitIn
         '
@@ -488,6 +488,6 @@ Partial Class PapersizeDialog
     Friend WithEvents RadioButtonUnitCm As System.Windows.Forms.RadioButton
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
-    Friend WithEvents RadioButtonVertical As System.Windows.Forms.RadioButton
-    Friend WithEvents RadioButtonHorizontal As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonLandscape As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonPortrait As System.Windows.Forms.RadioButton
 End Class

@@ -41,8 +41,8 @@ Public Class PapersizeDialog
             ' Fills the paper list and selects the report's paper even when the box already showed
             ' that printer, and so raised no event.
             Me.ComboBoxInstallPrinters_TextChanged(Me, EventArgs.Empty)
-            Me.RadioButtonHorizontal.Checked = Not .Papersize.IsLandscape
-            Me.RadioButtonVertical.Checked = .Papersize.IsLandscape
+            Me.RadioButtonPortrait.Checked = Not .Papersize.IsLandscape
+            Me.RadioButtonLandscape.Checked = .Papersize.IsLandscape
 
             Me.ControlShowPrintOptionsAllValues()
         End With
@@ -110,8 +110,8 @@ Public Class PapersizeDialog
         Me.ControlShowPrintOptionsValues()
     End Sub
 
-    Private Sub RadioButtonVertical_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
-        Handles RadioButtonVertical.CheckedChanged
+    Private Sub RadioButtonLandscape_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
+        Handles RadioButtonLandscape.CheckedChanged
 
         If Me.gArg Is Nothing OrElse Me.gIsInitializing Then
             Return
@@ -119,9 +119,8 @@ Public Class PapersizeDialog
 
         Me.gOrigPrintOptions = Me.gArg.PrintOptions.Clone()
 
-        ' RadioButtonVertical checked means landscape. Both buttons sit in GroupBox5, so toggling
-        ' either raises this one handler.
-        Me.gArg.PrintOptions.Papersize.IsLandscape = Me.RadioButtonVertical.Checked
+        ' Both buttons sit in GroupBox5, so toggling either raises this one handler.
+        Me.gArg.PrintOptions.Papersize.IsLandscape = Me.RadioButtonLandscape.Checked
 
         Me.UpdatePrintOptions()
     End Sub
@@ -176,7 +175,7 @@ Public Class PapersizeDialog
         End If
     End Sub
 
-    Private Sub TextBoxMarginBottom_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub TextBoxMargin_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles TextBoxMarginLeft.GotFocus, TextBoxMarginTop.GotFocus, TextBoxMarginRight.GotFocus, TextBoxMarginBottom.GotFocus
 
         Me.HScrollBar1.Enabled = True
@@ -222,7 +221,7 @@ Public Class PapersizeDialog
         End With
     End Sub
 
-    Private Sub TextBoxMarginBottom_Leave(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub TextBoxMargin_Leave(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles TextBoxMarginLeft.Leave, TextBoxMarginTop.Leave, TextBoxMarginRight.Leave, TextBoxMarginBottom.Leave
 
         Me.HScrollBar1.Enabled = False
